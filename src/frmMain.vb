@@ -23,7 +23,7 @@ Public Class frmMain
 
     Private Sub InitializeConnection()
 
-        Dim con As New MySqlConnection("server=" & My.Settings("ServerIp").ToString & ";uid=" & My.Settings("ServerUserName").ToString & ";pwd=" & My.Settings("ServerPassword").ToString & ";database=" & My.Settings("Database").ToString & ";")
+        Dim con As New MySqlConnection("server=" & My.Settings("ServerIP").ToString & ";uid=" & My.Settings("ServerUserName").ToString & ";pwd=" & My.Settings("ServerPassword").ToString & ";database=" & My.Settings("Database").ToString & ";")
         Try
             con.Open()
         Catch ex As Exception
@@ -94,11 +94,10 @@ Public Class frmMain
             Try
                 'Fetch all Db connections previously provided
                 Dim vData As String = System.IO.File.ReadAllText("dbConnections.txt")
-                ' Lines are written with Environment.NewLine, so splitting on vbCr leaves a line
-                ' feed in front of each later "server" key, where it is dropped along with the
-                ' key. The empty piece after the last line throws and is skipped by the inner
-                ' Catch.
-                For Each conn As String In vData.Split(vbCr)
+                ' Lines are written with Environment.NewLine, which ends in a line feed on every
+                ' platform; a carriage return before it is left after the last ";" and ignored.
+                ' The empty piece after the last line throws and is skipped by the inner Catch.
+                For Each conn As String In vData.Split(vbLf)
                     Try
                         Dim tmpCreds As New frmMain.ServerCreds
                         tmpCreds.serverIP = conn.Split(";")(0).Split("=")(1)
