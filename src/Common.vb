@@ -1,7 +1,3 @@
-Imports System.Security.Cryptography
-Imports System.Text
-Imports MySqlConnector
-
 ''' <summary>
 ''' What the forms share: the connection string in use, the signed-in state, the message boxes and
 ''' the data helpers.

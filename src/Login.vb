@@ -3,14 +3,18 @@
 ''' </summary>
 Public Class Login
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
-        Dim vRow As DataRow = UsersTable.Rows.Find(txtUserId.Text.Trim)
-        If vRow IsNot Nothing AndAlso vRow.Item("Password").ToString = txtPassword.Text Then
-            LoggedIn = True
-            Me.Close()
-        Else
-            err("Invalid user id or password.")
-            txtPassword.Focus()
-            txtPassword.SelectAll()
-        End If
+        Try
+            Dim vRow As DataRow = UsersTable.Rows.Find(txtUserId.Text.Trim)
+            If vRow IsNot Nothing AndAlso vRow.Item("Password").ToString = txtPassword.Text Then
+                LoggedIn = True
+                Me.Close()
+                Exit Sub
+            End If
+        Catch ex As FormatException
+            ' A user id that does not convert to the type of UserId matches no user.
+        End Try
+        err("Invalid user id or password.")
+        txtPassword.Focus()
+        txtPassword.SelectAll()
     End Sub
 End Class

@@ -1,5 +1,3 @@
-Imports MailGuard.Common
-
 ''' <summary>
 ''' The Configuration tab: Save / Test, senders, rules and webmail IPs (J4–J9, J12).
 ''' </summary>

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports MySqlConnector
-
 ' One main window and one database at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -69,17 +66,17 @@ Module Harness
     End Function
 
     ''' <summary>
-    ''' The main window, shown, after Save / Test with the given fields; no MailGuard table exists
-    ''' before, and every offer to create one is answered Yes.
+    ''' The main window, shown, after Save / Test to the stand-in mail database; no MailGuard table
+    ''' exists before, and every offer to create one is answered Yes.
     ''' </summary>
-    Public Function Connected(Optional ByVal server As String = "127.0.0.1", Optional ByVal password As String = "mailguard") As frmMain
+    Public Function Connected() As frmMain
         For Each table As String In {"mgallowedipstable", "mgrulestable", "mgviolationstable", "mgallowlocaldomainstable"}
             Sql("drop table if exists " & table)
         Next
         File.Delete("dbConnections.txt")
         Dim f As New frmMain
         f.Show()
-        Connect(f, server, password)
+        Connect(f, "127.0.0.1", "mailguard")
         Return f
     End Function
 

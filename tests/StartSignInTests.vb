@@ -1,5 +1,3 @@
-Imports MailGuard.Common
-
 ''' <summary>
 ''' Start (J1), sign-in with UseEmpower = y (J2) and the saved servers it lists (J3).
 ''' </summary>
@@ -56,10 +54,10 @@ Public Class StartSignInTests
     End Sub
 
     <Fact>
-    Public Sub WrongPasswordIsRefusedAndTheDialogStays()
+    Public Sub WrongUserOrPasswordIsRefusedAndTheDialogStays()
         Dim texts As List(Of String) = Nothing
-        Using f = Start(texts, SignIn("1001", "wrong"), SignIn("1001", "secret"))
-            Assert.Equal({"Invalid user id or password."}, texts)
+        Using f = Start(texts, SignIn("", "secret"), SignIn("1001", "wrong"), SignIn("1001", "secret"))
+            Assert.Equal({"Invalid user id or password.", "Invalid user id or password."}, texts)
             Assert.True(LoggedIn)
             Assert.False(f.IsDisposed)
         End Using

@@ -5,6 +5,6 @@ cd "$(dirname "$0")/.."
 bash stubs/db.sh
 dotnet build tests/MailGuard.Tests.vbproj
 cd tests/bin/Debug/net48
-MONO_IOMAP=all xvfb-run -a mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+xvfb-run -a mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   MailGuard.Tests.dll -noappdomain -xml results.xml
 python3 -c "import re; t = open('results.xml').read(); print(re.search(r'passed=\"(\d+)\"', t)[1], 'passed,', re.search(r'failed=\"(\d+)\"', t)[1], 'failed')"
