@@ -29,8 +29,8 @@ Module Harness
     Public Function Answering(ByVal act As Action, ParamArray steps() As Object) As List(Of String)
         Dim texts As New List(Of String)
         Dim pending As New Queue(Of Object)(steps)
+        ' Disposed at the end: Mono's finalizer fails on a dialog that still has an owner.
         Dim answered As New HashSet(Of Form)
-        ' Disposed here: Mono's finalizer fails on a dialog that still has an owner.
         Dim busy As Boolean
         Using t As New Timer With {.Interval = 20}
             AddHandler t.Tick,
