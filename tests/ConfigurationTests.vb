@@ -127,7 +127,6 @@ Public Class ConfigurationTests
             f.lstFromEmail.SelectedItem = "alice@example.com"
             For Each bad In {"dave", "@other.net", "dave@"}
                 f.txtToEmail.Text = bad
-                f.txtRemarks.Text = "approved"
                 Assert.Equal({"A rule must be in the format User@Domain / *@domain / *@*"}, Answering(AddressOf f.BtnSaveRule.PerformClick))
             Next
             f.txtToEmail.Text = "*@*"
