@@ -67,9 +67,12 @@ Public Class frmMain
             End If
         Catch sqlEx As MySqlException
             ErrorHandler("MainForm_Load" & vbCr & sqlEx.Message)
+            Application.Exit()
         Catch ex As Exception
             ErrorHandler("MainForm_Load" & vbCr & ex.Message)
             Application.Exit()
+        Finally
+            con.Dispose()
         End Try
     End Sub
     Private Sub loadUsers()
@@ -331,13 +334,13 @@ Public Class frmMain
         ' The exception table keys on FromEmail, so the old row is removed before any insert.
         xSQL("Delete from mgAllowLocalDomainstable where fromEmail=""" & MySqlHelper.EscapeString(txtFromEmail.Text.Trim) & """", False)
         If chkAllowException.Checked Then
-            xSQL("Insert into mgAllowLocalDomainsTable (FromEmail) Values (""" & MySqlHelper.EscapeString(txtFromEmail.Text) & """)", False)
+            xSQL("Insert into mgAllowLocalDomainsTable (FromEmail) Values (""" & MySqlHelper.EscapeString(txtFromEmail.Text.Trim) & """)", False)
         End If
         ' With an empty IP box the stored IPs are left as they are; the local-domain exception
         ' above is saved either way.
         If txtAllowedIPs.Text.Trim <> "" AndAlso txtFromEmail.Text.Trim <> "" Then
             Try
-                xSQL("Delete from mgAllowedIpsTable where accountAddress=""" & MySqlHelper.EscapeString(txtFromEmail.Text) & """", False)
+                xSQL("Delete from mgAllowedIpsTable where accountAddress=""" & MySqlHelper.EscapeString(txtFromEmail.Text.Trim) & """", False)
                 For Each tmpAllowedIP As String In txtAllowedIPs.Text.Split(",")
                     If tmpAllowedIP.Trim <> "" Then
                         xSQL("replace into mgallowedipstable (accountaddress,accountallowedips) values(""" & MySqlHelper.EscapeString(txtFromEmail.Text.Trim) & """,""" & MySqlHelper.EscapeString(tmpAllowedIP.Trim) & """)", False)
@@ -346,6 +349,7 @@ Public Class frmMain
                 ReloadFromEmailAddresses()
             Catch ex As Exception
                 err(ex.Message)
+                Exit Sub
             End Try
         End If
         Inform("Changes updated successfully.")
@@ -486,9 +490,8 @@ Public Class frmMain
 
             Case "Show Violations"
                 Dim violationsDt As New DataTable
-                ' Date() gives midnight, so the range runs from the start of the start date to the
-                ' start of the end date; later events on the end date fall outside it.
-                LoadInlineData(violationsDt, False, "Select * from mgviolationstable where EventTime between Date('" & dtpStartDate.Value.ToString("yyyy-MM-dd") & "') and Date('" & dtpEndDate.Value.ToString("yyyy-MM-dd") & "') order by EventTime DESC")
+                ' Date(EventTime) drops the time, so the range takes in the whole of both dates.
+                LoadInlineData(violationsDt, False, "Select * from mgviolationstable where Date(EventTime) between Date('" & dtpStartDate.Value.ToString("yyyy-MM-dd") & "') and Date('" & dtpEndDate.Value.ToString("yyyy-MM-dd") & "') order by EventTime DESC")
                 DataGridView1.DataSource = violationsDt
 
             Case "Purge Violations"
@@ -501,7 +504,7 @@ Public Class frmMain
                 If MessageBox.Show("Are you sure you wish to delete all MG violation entries between " & dtpStartDate.Value.ToString("yyyy-MM-dd") & " and " & dtpEndDate.Value.ToString("yyyy-MM-dd") & " ?", "Please confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     ' Same bounds as Show Violations, so the purge removes exactly the rows that
                     ' view lists for these dates.
-                    xSQL("Delete from mgviolationstable where EventTime between Date('" & dtpStartDate.Value.ToString("yyyy-MM-dd") & "') and Date('" & dtpEndDate.Value.ToString("yyyy-MM-dd") & "')", False)
+                    xSQL("Delete from mgviolationstable where Date(EventTime) between Date('" & dtpStartDate.Value.ToString("yyyy-MM-dd") & "') and Date('" & dtpEndDate.Value.ToString("yyyy-MM-dd") & "')", False)
                     MessageBox.Show("Violation entries deleted.", "Deletion complete", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 

@@ -87,8 +87,9 @@ Public Class TestingReportsTests
             Assert.Equal(1, Shown(f))
             Choose(f, "Show All Rules")
             Assert.Equal(2, Shown(f))
+            ' The end date's events count though they come after its midnight.
             f.dtpStartDate.Value = #1/1/2026#
-            f.dtpEndDate.Value = #2/1/2026#
+            f.dtpEndDate.Value = #1/20/2026#
             Choose(f, "Show Violations")
             Assert.Equal(2, Shown(f))
         End Using
@@ -102,7 +103,7 @@ Public Class TestingReportsTests
             f.dtpEndDate.Value = #1/1/2026#
             Assert.Equal({"End Date value has to be greater than Start Date value"}, Choose(f, "Purge Violations"))
             f.dtpStartDate.Value = #1/1/2026#
-            f.dtpEndDate.Value = #2/1/2026#
+            f.dtpEndDate.Value = #1/20/2026#
             Choose(f, "Purge Violations", DialogResult.No)
             Assert.Equal(3L, Sql("select count(*) from mgviolationstable"))
             Assert.Equal("Violation entries deleted.", Choose(f, "Purge Violations").Last)
