@@ -133,7 +133,7 @@ Public Class frmMain
 
 
     End Sub
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Without "y" the login dialog is never shown, and dbConnections.txt is read only in
         ' Login_Close, so no saved servers are listed.
         If My.Settings.UseEmpower.ToLower = "y" Then
@@ -330,7 +330,7 @@ Public Class frmMain
         
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BtnSaveFromEmailAddress.Click
+    Private Sub BtnSaveFromEmailAddress_Click(sender As Object, e As EventArgs) Handles BtnSaveFromEmailAddress.Click
         ' The exception table keys on FromEmail, so the old row is removed before any insert.
         xSQL("Delete from mgAllowLocalDomainstable where fromEmail=""" & MySqlHelper.EscapeString(txtFromEmail.Text.Trim) & """", False)
         If chkAllowException.Checked Then
@@ -474,12 +474,12 @@ Public Class frmMain
         txtServerPassword.Text = targetSvr.Pwd
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboAction.SelectedIndexChanged
+    Private Sub comboAction_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboAction.SelectedIndexChanged
         Select Case comboAction.Text
             Case "Show Allowed IPs"
-                Dim violationsDt As New DataTable
-                LoadInlineData(violationsDt, False, "Select accountaddress,accountallowedips from mgallowedipstable order by lastmodified desc")
-                DataGridView1.DataSource = violationsDt
+                Dim allowedIpsDt As New DataTable
+                LoadInlineData(allowedIpsDt, False, "Select accountaddress,accountallowedips from mgallowedipstable order by lastmodified desc")
+                DataGridView1.DataSource = allowedIpsDt
 
             Case "Show All Rules"
                 ' This local rulesDt hides the form field, so the grid view leaves the loaded
