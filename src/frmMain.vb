@@ -52,10 +52,7 @@ Public Class frmMain
                         loadUsers()
 
 
-                        With loginForm
-                            .ShowDialog()
-
-                        End With
+                        loginForm.ShowDialog()
 
                     End Using
                 End With
@@ -92,8 +89,6 @@ Public Class frmMain
         ' Without a login the application exits; the tabs are enabled only after one.
         If LoggedIn Then
             TabControl1.Enabled = True
-            If My.Settings.ServerIP <> "" Then
-            End If
             Try
                 'Fetch all Db connections previously provided
                 Dim vData As String = System.IO.File.ReadAllText("dbConnections.txt")
@@ -184,8 +179,7 @@ Public Class frmMain
                         ' webmail IPs load only once every table check has passed.
                         If MessageBox.Show("The table `mgallowedipstable` does not exist." & vbCrLf & "Would you like MailGuard to try creating it?", "Please confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             Try
-                                Dim tmpSQL As String = "CREATE TABLE `mgallowedipstable` (`Sno` int(255) NOT NULL AUTO_INCREMENT,`Accountaddress` varchar(255) NOT NULL,`AccountAllowedIPs` varchar(255) NOT NULL,`LastModified` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,PRIMARY KEY (`Sno`),UNIQUE KEY `c` (`Accountaddress`,`AccountAllowedIPs`),KEY `a` (`Accountaddress`),KEY `b` (`AccountAllowedIPs`)) ENGINE=InnoDB AUTO_INCREMENT=1 DEFAULT CHARSET=utf8;"
-                                comm.CommandText = tmpSQL
+                                comm.CommandText = "CREATE TABLE `mgallowedipstable` (`Sno` int(255) NOT NULL AUTO_INCREMENT,`Accountaddress` varchar(255) NOT NULL,`AccountAllowedIPs` varchar(255) NOT NULL,`LastModified` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,PRIMARY KEY (`Sno`),UNIQUE KEY `c` (`Accountaddress`,`AccountAllowedIPs`),KEY `a` (`Accountaddress`),KEY `b` (`AccountAllowedIPs`)) ENGINE=InnoDB AUTO_INCREMENT=1 DEFAULT CHARSET=utf8;"
                                 comm.ExecuteNonQuery()
                                 Inform("The table `mgallowedipstable` was successfully created.")
                             Catch ex As MySqlException
@@ -205,8 +199,7 @@ Public Class frmMain
                     Catch sqlEx As MySqlException
                         If MessageBox.Show("The table `mgrulestable` does not exist in the maildb database." & vbCrLf & "Would you like MailGuard to try creating it?", "Please confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             Try
-                                Dim tmpSQL As String = "CREATE TABLE `mgrulestable` (`RuleId` int(255) NOT NULL AUTO_INCREMENT,`FromEmail` varchar(255) NOT NULL,`ToEmail` varchar(255) NOT NULL,`Remarks` varchar(200) DEFAULT '',`LastModified` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,`Enabled` char(1) DEFAULT 'y' COMMENT 'y/n - Is this rule enabled or not',PRIMARY KEY (`RuleId`),UNIQUE KEY `c` (`FromEmail`,`ToEmail`),KEY `a` (`FromEmail`),KEY `b` (`ToEmail`)) ENGINE=InnoDB AUTO_INCREMENT=111 DEFAULT CHARSET=utf8;"
-                                comm.CommandText = tmpSQL
+                                comm.CommandText = "CREATE TABLE `mgrulestable` (`RuleId` int(255) NOT NULL AUTO_INCREMENT,`FromEmail` varchar(255) NOT NULL,`ToEmail` varchar(255) NOT NULL,`Remarks` varchar(200) DEFAULT '',`LastModified` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,`Enabled` char(1) DEFAULT 'y' COMMENT 'y/n - Is this rule enabled or not',PRIMARY KEY (`RuleId`),UNIQUE KEY `c` (`FromEmail`,`ToEmail`),KEY `a` (`FromEmail`),KEY `b` (`ToEmail`)) ENGINE=InnoDB AUTO_INCREMENT=111 DEFAULT CHARSET=utf8;"
                                 comm.ExecuteNonQuery()
                                 Inform("The table `mgrulestable` was successfully created.")
                             Catch ex As MySqlException
@@ -252,8 +245,7 @@ Public Class frmMain
                     Catch sqlEx As MySqlException
                         If MessageBox.Show("The table `mgviolationstable` does not exist in the maildb database." & vbCrLf & "Would you like MailGuard to try creating it?", "Please confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             Try
-                                Dim tmpSQL As String = "CREATE TABLE `mgviolationstable` (`Sno` int(255) NOT NULL AUTO_INCREMENT,`FromEmail` varchar(255) NOT NULL,`FromIP` varchar(18) DEFAULT NULL,`ToEmail` varchar(255) NOT NULL DEFAULT '',`Message` varchar(200) DEFAULT '',`EventTime` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP,PRIMARY KEY (`Sno`)) ENGINE=InnoDB AUTO_INCREMENT=116 DEFAULT CHARSET=utf8;"
-                                comm.CommandText = tmpSQL
+                                comm.CommandText = "CREATE TABLE `mgviolationstable` (`Sno` int(255) NOT NULL AUTO_INCREMENT,`FromEmail` varchar(255) NOT NULL,`FromIP` varchar(18) DEFAULT NULL,`ToEmail` varchar(255) NOT NULL DEFAULT '',`Message` varchar(200) DEFAULT '',`EventTime` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP,PRIMARY KEY (`Sno`)) ENGINE=InnoDB AUTO_INCREMENT=116 DEFAULT CHARSET=utf8;"
                                 comm.ExecuteNonQuery()
                                 Inform("The table `mgviolationstable` was successfully created.")
                             Catch ex As MySqlException
@@ -273,8 +265,7 @@ Public Class frmMain
                     Catch sqlEx As MySqlException
                         If MessageBox.Show("The table `mgallowLocalDomainsTable` does not exist in the maildb database." & vbCrLf & "Would you like MailGuard to try creating it?", "Please confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             Try
-                                Dim tmpSQL As String = "CREATE TABLE `mgallowlocaldomainstable` ( `FromEmail` varchar(255) NOT NULL,  PRIMARY KEY (`FromEmail`)) ENGINE=InnoDB DEFAULT CHARSET=utf8;"
-                                comm.CommandText = tmpSQL
+                                comm.CommandText = "CREATE TABLE `mgallowlocaldomainstable` ( `FromEmail` varchar(255) NOT NULL,  PRIMARY KEY (`FromEmail`)) ENGINE=InnoDB DEFAULT CHARSET=utf8;"
                                 comm.ExecuteNonQuery()
                                 Inform("The table `mgallowLocalDomainsTable` was successfully created.")
                             Catch ex As MySqlException
@@ -313,8 +304,7 @@ Public Class frmMain
         Next
         ' Relative path, read from the working directory. A missing file throws into the caller's
         ' Catch after the address list has already been filled.
-        Dim vData As String = My.Computer.FileSystem.ReadAllText("MailGuard.vbs")
-        TextBox1.Text = vData
+        TextBox1.Text = My.Computer.FileSystem.ReadAllText("MailGuard.vbs")
     End Sub
     Private Sub lstFromEmail_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstFromEmail.SelectedIndexChanged
         Try
@@ -449,10 +439,9 @@ Public Class frmMain
     Private Sub BtnSendTestMail_Click(sender As Object, e As EventArgs) Handles BtnSendTestMail.Click
         If txtFromEmailTest.Text.Trim <> "" AndAlso txtToEmailTest.Text.Trim <> "" Then
             Try
-                Dim errString As String = ""
                 ' An empty result from MGCheck means every recipient passed; any other text lists
                 ' the ones refused.
-                errString = xSQL("Select MGCheck(""" & MySqlHelper.EscapeString(txtFromEmailTest.Text) & """,""" & MySqlHelper.EscapeString(txtToEmailTest.Text) & """)", True).ToString
+                Dim errString As String = xSQL("Select MGCheck(""" & MySqlHelper.EscapeString(txtFromEmailTest.Text) & """,""" & MySqlHelper.EscapeString(txtToEmailTest.Text) & """)", True).ToString
                 If errString = "" Then
                     Inform("All recipients can be emailed.")
                 Else
