@@ -23,7 +23,7 @@ Public Class frmMain
 
     Private Sub InitializeConnection()
 
-        Dim con As New MySqlConnection("server=" & My.Settings("ServerIP").ToString & ";uid=" & My.Settings("ServerUserName").ToString & ";pwd=" & My.Settings("ServerPassword").ToString & ";database=" & My.Settings("Database").ToString & ";")
+        Dim con As New MySqlConnection("server=" & My.Settings.ServerIP & ";uid=" & My.Settings.ServerUserName & ";pwd=" & My.Settings.ServerPassword & ";database=" & My.Settings.Database & ";")
         Try
             con.Open()
         Catch ex As Exception
@@ -91,13 +91,13 @@ Public Class frmMain
             TabControl1.Enabled = True
             Try
                 'Fetch all Db connections previously provided
-                Dim vData As String = System.IO.File.ReadAllText("dbConnections.txt")
+                Dim vData As String = File.ReadAllText("dbConnections.txt")
                 ' Lines are written with Environment.NewLine, which ends in a line feed on every
                 ' platform; a carriage return before it is left after the last ";" and ignored.
                 ' The empty piece after the last line throws and is skipped by the inner Catch.
                 For Each conn As String In vData.Split(vbLf)
                     Try
-                        Dim tmpCreds As New frmMain.ServerCreds
+                        Dim tmpCreds As New ServerCreds
                         tmpCreds.serverIP = conn.Split(";")(0).Split("=")(1)
                         tmpCreds.UserName = conn.Split(";")(1).Split("=")(1)
                         ' The password part is cut after its first "=" rather than split, so a
@@ -151,7 +151,7 @@ Public Class frmMain
                     ' go into constring for this session.
                     If Not DBConnections.ContainsKey(txtServerIP.Text.Trim) Then
                         Try
-                            Dim tmpCreds As New frmMain.ServerCreds
+                            Dim tmpCreds As New ServerCreds
                             tmpCreds.serverIP = txtServerIP.Text.Trim
                             tmpCreds.UserName = txtServerUserName.Text.Trim
                             tmpCreds.Pwd = txtServerPassword.Text.Trim
@@ -358,7 +358,7 @@ Public Class frmMain
                 lstToEmail.Items.Add(row.Item("ToEmail").ToString)
             Next
             txtFromEmailTest.Text = lstFromEmail.SelectedItem.ToString
-            If CInt(xSQL("Select count(*) from mgAllowLocalDomainsTable where FromEmail=""" & MySqlHelper.EscapeString(lstFromEmail.SelectedItem.ToString) & """", True).ToString) = 1 Then
+            If CInt(xSQL("Select count(*) from mgAllowLocalDomainsTable where FromEmail=""" & MySqlHelper.EscapeString(lstFromEmail.SelectedItem.ToString) & """", True)) = 1 Then
                 chkAllowException.Checked = True
             Else
                 chkAllowException.Checked = False
@@ -372,7 +372,7 @@ Public Class frmMain
         ' Rows.Find in lstToEmail_SelectedIndexChanged and BtnSaveRule_Click needs a primary key;
         ' column 0 is ToEmail from the query above.
         If rulesDt.PrimaryKey.Length = 0 Then
-            Dim pkCol(1) As DataColumn
+            Dim pkCol(0) As DataColumn
             pkCol(0) = rulesDt.Columns(0)
             rulesDt.PrimaryKey = pkCol
         End If
@@ -424,10 +424,10 @@ Public Class frmMain
                 ' Insert or update is chosen from the rules loaded for the selected sender, not
                 ' from a fresh query, so rulesDt must be current when this runs.
                 If rulesDt.Rows.Find(txtToEmail.Text.Trim) Is Nothing Then
-                    xSQL("Insert into mgrulestable (FromEmail,ToEmail,Remarks,Enabled) Values(""" & MySqlHelper.EscapeString(lstFromEmail.SelectedItem.ToString) & """,""" & MySqlHelper.EscapeString(txtToEmail.Text.Trim) & """,""" & MySqlHelper.EscapeString(txtRemarks.Text.Trim) & """,""" & IIf(chkEnabled.Checked, "y", "n").ToString & """)", False)
+                    xSQL("Insert into mgrulestable (FromEmail,ToEmail,Remarks,Enabled) Values(""" & MySqlHelper.EscapeString(lstFromEmail.SelectedItem.ToString) & """,""" & MySqlHelper.EscapeString(txtToEmail.Text.Trim) & """,""" & MySqlHelper.EscapeString(txtRemarks.Text.Trim) & """,""" & IIf(chkEnabled.Checked, "y", "n") & """)", False)
                     Inform("Rule added successfully.")
                 Else
-                    xSQL("Update mgrulestable Set Remarks=""" & MySqlHelper.EscapeString(txtRemarks.Text.Trim) & """,Enabled=""" & IIf(chkEnabled.Checked, "y", "n").ToString & """ where FromEmail=""" & MySqlHelper.EscapeString(lstFromEmail.SelectedItem.ToString) & """ and ToEmail=""" & MySqlHelper.EscapeString(txtToEmail.Text.Trim) & """", False)
+                    xSQL("Update mgrulestable Set Remarks=""" & MySqlHelper.EscapeString(txtRemarks.Text.Trim) & """,Enabled=""" & IIf(chkEnabled.Checked, "y", "n") & """ where FromEmail=""" & MySqlHelper.EscapeString(lstFromEmail.SelectedItem.ToString) & """ and ToEmail=""" & MySqlHelper.EscapeString(txtToEmail.Text.Trim) & """", False)
                     Inform("Rule updated successfully.")
                 End If
                 ' Reloads rulesDt so the next save sees the row just written.
@@ -456,7 +456,7 @@ Public Class frmMain
     Private Sub comboServerList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboServerList.SelectedIndexChanged
         ' Combo items are added only together with a DBConnections entry under the same IP, so the
         ' lookup key exists.
-        Dim targetSvr As frmMain.ServerCreds = DBConnections.Item(comboServerList.Text)
+        Dim targetSvr As ServerCreds = DBConnections.Item(comboServerList.Text)
         txtDatabase.Text = targetSvr.DB
         txtServerIP.Text = targetSvr.serverIP
         txtServerUserName.Text = targetSvr.UserName
