@@ -1,5 +1,5 @@
 ''' <summary>
-''' The Configuration tab: Save / Test, senders, rules and webmail IPs (J4–J9, J12).
+''' The Configuration tab: Save / Test, senders, rules and webmail IPs.
 ''' </summary>
 Public Class ConfigurationTests
     <Fact>

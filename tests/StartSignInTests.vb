@@ -1,5 +1,5 @@
 ''' <summary>
-''' Start (J1), sign-in with UseEmpower = y (J2) and the saved servers it lists (J3).
+''' Start, sign-in with UseEmpower = y and the saved servers it lists.
 ''' </summary>
 Public Class StartSignInTests
     Implements IDisposable

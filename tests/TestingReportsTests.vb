@@ -1,5 +1,5 @@
 ''' <summary>
-''' The Testing/Reports tab: Test through MGCheck (J10) and the reports (J11).
+''' The Testing/Reports tab: Test through MGCheck and the reports.
 ''' </summary>
 Public Class TestingReportsTests
     Private Shared Sub AddRule(ByVal sender As String, ByVal recipient As String, Optional ByVal enabled As String = "y")
